@@ -6,7 +6,7 @@ Imports System.IO
 
 Public Class Diretorios
     Private configuracoes As List(Of Configuracao)
-    Private log As New Log
+    Private log As New Util.Log
 
     Private Sub Diretorios_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ObterConfiguracoes()
@@ -132,7 +132,7 @@ Public Class Diretorios
     Private Sub PopularDgv(configs As List(Of Entidades.Configuracao))
         dgvDiretorios.Rows.Clear()
         For Each conf In configs
-            For Each dir In conf.diretorios
+            For Each dir As Diretorio In conf.diretorios
                 ' Values follow the column order iddiretorio, cpfCnpj, diretorio, mover; excluir
                 ' shows its designer image and rolagem stays empty.
                 dgvDiretorios.Rows.Add({dir.id, Formatacao.FormatarCpfCnpj(conf.cpfCnpj), dir.caminho, If(conf.moverArquivos, "Sim", "Não")})

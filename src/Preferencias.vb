@@ -5,7 +5,7 @@ Public Class Preferencias
         verificarConfiguracoes()
     End Sub
 
-    Private Sub cbbMedidaIntervalo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbbMedidaIntervalo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbHora.CheckedChanged, rdbMinuto.CheckedChanged
         alterarLimitesNudIntervalo()
     End Sub
 

@@ -754,7 +754,7 @@ Public Class Principal
     ''' <remarks></remarks>
     Private Sub VerificarVersaoNetFramewrok()
         Dim log As Util.Log = New Util.Log()
-        Dim rk As RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, "").OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
+        Dim rk As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
         Dim names As String() = rk.GetSubKeyNames()
 
         For i As Integer = 0 To names.Count - 1
@@ -795,7 +795,7 @@ Public Class Principal
                 pInstalar.WaitForExit()
                 If pInstalar.ExitCode = 0 Then
                     ' verificar versão do .NET
-                    rk = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, "").OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
+                    rk = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
                     names = rk.GetSubKeyNames()
 
                     For i As Integer = 0 To names.Count - 1

@@ -6,6 +6,88 @@ Imports System.Xml.Serialization
 Namespace wsLicenca
 
     ''' <summary>
+    ''' SOAP client of the licence service, in the style of wsRecebimento.RecebimentoDFe.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="LicencaWsSoap", [Namespace]:="http://servicodfe.example/")>  _
+    Public Class LicencaWs
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+
+        Public Sub New(ByVal url As String)
+            MyBase.New
+            Me.Url = url
+        End Sub
+
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://servicodfe.example/Solicitar", RequestNamespace:="http://servicodfe.example/", ResponseNamespace:="http://servicodfe.example/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Solicitar(ByVal pedidoLicenca As pedidoLicenca) As verificacaoPedidoLicenca
+            Dim results() As Object = Me.Invoke("Solicitar", New Object() {pedidoLicenca})
+            Return CType(results(0),verificacaoPedidoLicenca)
+        End Function
+
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://servicodfe.example/Verificar", RequestNamespace:="http://servicodfe.example/", ResponseNamespace:="http://servicodfe.example/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Verificar(ByVal licenca As licenca) As verificacaoLicenca
+            Dim results() As Object = Me.Invoke("Verificar", New Object() {licenca})
+            Return CType(results(0),verificacaoLicenca)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A stored licence sent to Verificar: the CPF/CNPJ and its key.
+    ''' </summary>
+    <System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://servicodfe.example/")>  _
+    Public Class licenca
+         Inherits Object
+
+        Private identificacaoField As String
+
+        Private autenticacaoField As String
+
+        Private codWsField As Integer
+
+        Private catAplicacaoField As Integer
+
+        Public Property identificacao() As String
+            Get
+                Return Me.identificacaoField
+            End Get
+            Set
+                Me.identificacaoField = value
+            End Set
+        End Property
+
+        Public Property autenticacao() As String
+            Get
+                Return Me.autenticacaoField
+            End Get
+            Set
+                Me.autenticacaoField = value
+            End Set
+        End Property
+
+        Public Property codWs() As Integer
+            Get
+                Return Me.codWsField
+            End Get
+            Set
+                Me.codWsField = value
+            End Set
+        End Property
+
+        Public Property catAplicacao() As Integer
+            Get
+                Return Me.catAplicacaoField
+            End Get
+            Set
+                Me.catAplicacaoField = value
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>
     ''' Licence request sent to the service. A null identificacao is left out of the XML, but codWs
     ''' and catAplicacao are value types and are always sent, as 0 when never set.
     ''' </summary>
