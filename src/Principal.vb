@@ -583,7 +583,7 @@ Public Class Principal
         Dim data1 As Date = Me.dtpData1Pesquisa.Value.Date
         Dim data2 As Date = Me.dtpData2Pesquisa.Value.Date
         Try
-            envios = db.Obter(IIf(Me.cbbCpfCnpjPesquisa.SelectedIndex = 0, 0, Globais.Configuracoes(Me.cbbCpfCnpjPesquisa.SelectedIndex - 1).id),
+            envios = db.Obter(If(Me.cbbCpfCnpjPesquisa.SelectedIndex = 0, 0, Globais.Configuracoes(Me.cbbCpfCnpjPesquisa.SelectedIndex - 1).id),
                               New Date(data1.Year, data1.Month, data1.Day, 0, 0, 0, 0),
                               New Date(data2.Year, data2.Month, data2.Day, 23, 59, 59, 999),
                               Me.txtNomeArquivoPesquisa.Text, _
