@@ -11,7 +11,7 @@ mono stubs/ServicosWs/bin/Debug/net48/ServicosWs.exe "$porta" &
 servicos=$!
 trap 'kill $servicos 2>/dev/null' EXIT
 until (exec 3<>"/dev/tcp/127.0.0.1/$porta") 2>/dev/null; do sleep 0.2; done
-export MONO_IOMAP=all http_proxy="http://127.0.0.1:$porta"
+export MONO_IOMAP=all http_proxy="http://127.0.0.1:$porta" FONTCONFIG_FILE="$PWD/stubs/fontes.conf"
 if [ -n "${DISPLAY:-}" ]; then
   mono src/bin/Debug/net48/EnviadorXML.exe
 else
