@@ -85,6 +85,23 @@ Public Class PrincipalTests : Inherits Ambiente
     End Sub
 
     <Test>
+    Public Sub Lote_recusado_e_registrado_e_mostrado_pela_situacao_do_recebimento()
+        IniciarServicos()
+        Dim licenca = GravarLicenca("123")
+        Dim monitorada As String = Directory.CreateDirectory(Path.Combine(pasta, "xml")).FullName
+        File.WriteAllText(Path.Combine(monitorada, "nota.xml"), NFe("123", "98765432100"))
+
+        Using principal As New Principal
+            principal.VerificarDiretorio(licenca, monitorada)
+            Abrir(principal, licenca)
+            Dim linha = principal.dgvDocs.Rows(0)
+            Assert.That(linha.Cells("descricaoStatusEnvio").Value, Iz.EqualTo("Identificação inválida"))
+            Assert.That(File.Exists(CStr(linha.Cells("arquivoMovido").Value)), Iz.True)
+            Assert.That(CStr(linha.Cells("arquivoMovido").Value), Does.Contain("/Item201/"))
+        End Using
+    End Sub
+
+    <Test>
     Public Sub Pesquisa_do_historico_filtra_por_licenca_datas_texto_e_situacao()
         Dim cnpj = GravarLicenca("12345678000199")
         Dim cpf = GravarLicenca("98765432100")

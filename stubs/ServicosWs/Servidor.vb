@@ -40,50 +40,57 @@ Public Class Servidor
 
     Private Sub Atender(cliente As TcpClient)
         Using cliente
-            Dim fluxo As NetworkStream = cliente.GetStream()
-            Dim linhas As String() = LerCabecalho(fluxo).Split({vbCrLf}, StringSplitOptions.None)
-            ' A connection that only checks the port sends nothing.
-            If linhas(0).Split(" "c).Length < 2 Then Return
-            Dim caminho As String = New Uri(New Uri("http://localhost/"), linhas(0).Split(" "c)(1)).AbsolutePath
-            Dim tamanho As Integer = 0
-            For Each linha As String In linhas.Skip(1)
-                Dim partes As String() = linha.Split({":"c}, 2)
-                If partes.Length < 2 Then Continue For
-                Dim nome As String = partes(0).Trim().ToLowerInvariant()
-                If nome = "content-length" Then tamanho = Integer.Parse(partes(1).Trim())
-                If nome = "expect" AndAlso partes(1).Trim().ToLowerInvariant() = "100-continue" Then
-                    Escrever(fluxo, "HTTP/1.1 100 Continue" & vbCrLf & vbCrLf)
-                End If
-            Next
-            Dim corpo(tamanho - 1) As Byte
-            Dim lidos As Integer = 0
-            While lidos < tamanho
-                Dim n As Integer = fluxo.Read(corpo, lidos, tamanho - lidos)
-                If n = 0 Then Exit While
-                lidos += n
-            End While
-
-            Dim situacao As String = "200 OK"
-            Dim resposta As XElement
             Try
-                Dim operacao As XElement = XDocument.Parse(Encoding.UTF8.GetString(corpo, 0, lidos)).Root.Element(Soap + "Body").Elements().First()
-                Select Case caminho.ToLowerInvariant()
-                    Case "/licencaws.asmx"
-                        resposta = LicencaServico.Responder(operacao)
-                    Case "/recebimentodfe.asmx"
-                        resposta = recebimento.Responder(operacao)
-                    Case Else
-                        Throw New InvalidOperationException("Serviço desconhecido: " & caminho)
-                End Select
-            Catch ex As Exception
-                situacao = "500 Internal Server Error"
-                resposta = New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))
+                Responder(cliente.GetStream())
+            Catch ex As IO.IOException
+                ' The client went away in the middle of the exchange.
             End Try
-
-            Dim xml As Byte() = Encoding.UTF8.GetBytes(New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap), New XElement(Soap + "Body", resposta)).ToString(SaveOptions.DisableFormatting))
-            Escrever(fluxo, "HTTP/1.1 " & situacao & vbCrLf & "Content-Type: text/xml; charset=utf-8" & vbCrLf & "Content-Length: " & xml.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-            fluxo.Write(xml, 0, xml.Length)
         End Using
+    End Sub
+
+    Private Sub Responder(fluxo As NetworkStream)
+        Dim linhas As String() = LerCabecalho(fluxo).Split({vbCrLf}, StringSplitOptions.None)
+        ' A connection that only checks the port sends nothing.
+        If linhas(0).Split(" "c).Length < 2 Then Return
+        Dim caminho As String = New Uri(New Uri("http://localhost/"), linhas(0).Split(" "c)(1)).AbsolutePath
+        Dim tamanho As Integer = 0
+        For Each linha As String In linhas.Skip(1)
+            Dim partes As String() = linha.Split({":"c}, 2)
+            If partes.Length < 2 Then Continue For
+            Dim nome As String = partes(0).Trim().ToLowerInvariant()
+            If nome = "content-length" Then tamanho = Integer.Parse(partes(1).Trim())
+            If nome = "expect" AndAlso partes(1).Trim().ToLowerInvariant() = "100-continue" Then
+                Escrever(fluxo, "HTTP/1.1 100 Continue" & vbCrLf & vbCrLf)
+            End If
+        Next
+        Dim corpo(tamanho - 1) As Byte
+        Dim lidos As Integer = 0
+        While lidos < tamanho
+            Dim n As Integer = fluxo.Read(corpo, lidos, tamanho - lidos)
+            If n = 0 Then Exit While
+            lidos += n
+        End While
+
+        Dim situacao As String = "200 OK"
+        Dim resposta As XElement
+        Try
+            Dim operacao As XElement = XDocument.Parse(Encoding.UTF8.GetString(corpo, 0, lidos)).Root.Element(Soap + "Body").Elements().First()
+            Select Case caminho.ToLowerInvariant()
+                Case "/licencaws.asmx"
+                    resposta = LicencaServico.Responder(operacao)
+                Case "/recebimentodfe.asmx"
+                    resposta = recebimento.Responder(operacao)
+                Case Else
+                    Throw New InvalidOperationException("Serviço desconhecido: " & caminho)
+            End Select
+        Catch ex As Exception
+            situacao = "500 Internal Server Error"
+            resposta = New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))
+        End Try
+
+        Dim xml As Byte() = Encoding.UTF8.GetBytes(New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap), New XElement(Soap + "Body", resposta)).ToString(SaveOptions.DisableFormatting))
+        Escrever(fluxo, "HTTP/1.1 " & situacao & vbCrLf & "Content-Type: text/xml; charset=utf-8" & vbCrLf & "Content-Length: " & xml.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+        fluxo.Write(xml, 0, xml.Length)
     End Sub
 
     ''' <summary>
