@@ -149,14 +149,14 @@ Public Class Principal
                 ' Nova chamada do método, pois pode haver configuração
                 IniciarEnvio()
                 Exit Sub
-            ElseIf Globais.Configuracoes.Equals(Nothing) Then
+            ElseIf Globais.Configuracoes Is Nothing Then
                 MessageBox("Não foi possível verificar as licenças de uso. Reinicie o Enviador XML!")
                 EncerrarSistema(1)
             End If
 
             ValidarLicencas()
 
-            If Globais.Configuracoes.Equals(Nothing) Then
+            If Globais.Configuracoes Is Nothing Then
                 MessageBox("Não foi possível validar as licenças de uso.")
                 EncerrarSistema(1)
             End If
