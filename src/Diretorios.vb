@@ -68,6 +68,7 @@ Public Class Diretorios
             cbbConfiguracao.SelectedIndex = 0
             cbbPesquisaConfiguracoes.SelectedIndex = 0
         Catch ex As Exception
+            log.GravarEx(ex, "", "")
             MessageBox.Show("Houve uma falha ao obter as configurações!", "Mensagem do Enviador XML")
         End Try
     End Sub
@@ -93,6 +94,10 @@ Public Class Diretorios
         End If
         If Not Directory.Exists(txtDiretorio.Text) Then
             MessageBox.Show("O caminho informado não existe...", "Mensagem do Enviador XML")
+            Return
+        End If
+        If cbbConfiguracao.SelectedIndex < 0 Then
+            MessageBox.Show("Selecione um CPF/CNPJ!", "Mensagem do Enviador XML")
             Return
         End If
 

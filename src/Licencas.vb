@@ -122,9 +122,9 @@ Public Class Licencas
                             log.GravarMsg("Falha ao salvar a licença...", "")
 
                         Case Else
-                            log.GravarMsg("Licença salva com sucesso...", "")
-
                             ListarLicencas()
+
+                            log.GravarMsg("Licença salva com sucesso...", "")
                     End Select
                 Catch ex As Exception
                     MessageBox.Show("Não foi possível escrever o log no diretório do sistema...Certifique-se de que o seu usuário tem permissão de escrita na pasta onde o Enviador XML está instalado!", "Mensagem do Enviador XML")

@@ -84,7 +84,9 @@ Public Class Preferencias
             Dim db As New Database.DbDiretorio
 
             For Each diretorio As Entidades.Diretorio In db.Obter(0)
-                If diretorio.caminho.Contains(fdb1.SelectedPath) Then
+                ' Refused both inside a monitored folder and above one (VerificarArquivos skips a
+                ' monitored folder that lies under the destination).
+                If fdb1.SelectedPath.Contains(diretorio.caminho) OrElse diretorio.caminho.Contains(fdb1.SelectedPath) Then
                     MessageBox.Show("Não é possível escolher este diretório. O diretório de destino dos arquivos enviados não pode estar na hierarquia de um diretório que é monitorado...", "Mensagem do Enviador XML")
                     ' A rejected choice also clears any earlier path.
                     Me.txtDiretorioDestino.Text = ""

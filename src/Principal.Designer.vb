@@ -256,11 +256,11 @@ Partial Class Principal
         '
         'lblQuantidadeArquivos
         '
-        Me.lblQuantidadeArquivos.AutoSize = True
-        Me.lblQuantidadeArquivos.Location = New System.Drawing.Point(9, 527)
+        Me.lblQuantidadeArquivos.AutoSize = False
+        Me.lblQuantidadeArquivos.Location = New System.Drawing.Point(9, 250)
         Me.lblQuantidadeArquivos.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblQuantidadeArquivos.Name = "lblQuantidadeArquivos"
-        Me.lblQuantidadeArquivos.Size = New System.Drawing.Size(0, 16)
+        Me.lblQuantidadeArquivos.Size = New System.Drawing.Size(225, 32)
         Me.lblQuantidadeArquivos.TabIndex = 24
         '
         'btnPesquisar

@@ -475,6 +475,8 @@ Public Class Principal
 
                 Dim xdoc As XmlDocument = New XmlDocument()
                 For Each f As FileInfo In fArquivos
+                    ' Deixa o arquivo no lugar, sem registro, para a próxima configuração.
+                    Dim proximaConfiguracao As Boolean = False
                     Try
                         envio.codHash = f.GetHashCode()
                         envio.caminho = f.FullName
@@ -494,6 +496,7 @@ Public Class Principal
                         If resul.status = wsRecebimento.statusRecebimento.Item101 AndAlso Not IsNothing(resul.processamento) AndAlso resul.processamento.Count <> 0 Then
 
                             If resul.processamento(0).status = statusProcessamentoDFe.Item301 AndAlso Not configuracao.chave.Equals(Globais.Configuracoes(Globais.Configuracoes.Count - 1).chave) Then
+                                proximaConfiguracao = True
                                 Continue For
                             End If
                             envio.protocolo = IIf(IsNumeric(resul.processamento(0).protocolo), resul.processamento(0).protocolo, 0)
@@ -512,12 +515,14 @@ Public Class Principal
                         envio.resultadoProcessamento = EnviadorXML.Util.ResultadoProcessamentoDFe.FalhaEstruturaXML
                         resultadoEnvio = "Falha de leitura"
                     Finally
-                        MoverArquivoEnviado(envio.caminho, envio.caminhoMovido, configuracao.cpfCnpj, resultadoEnvio, _log)
+                        If Not proximaConfiguracao Then
+                            MoverArquivoEnviado(envio.caminho, envio.caminhoMovido, configuracao.cpfCnpj, resultadoEnvio, _log)
 
-                        If envio.id = 0 Then
-                            dbEnvio.CriarRegistro(envio)
-                        Else
-                            dbEnvio.Atualizar(envio)
+                            If envio.id = 0 Then
+                                dbEnvio.CriarRegistro(envio)
+                            Else
+                                dbEnvio.Atualizar(envio)
+                            End If
                         End If
                     End Try
                 Next
@@ -542,7 +547,7 @@ Public Class Principal
             End If
             ' Adiciona hora minuto e segundo para evitar conflitos e perde de histórico...
             If File.Exists(caminhoMovido) Then
-                caminhoMovido = caminhoMovido.Replace(".xml", Now.ToString("HHmmssfff") & ".xml")
+                caminhoMovido = Path.ChangeExtension(caminhoMovido, Nothing) & Now.ToString("HHmmssfff") & Path.GetExtension(caminhoMovido)
             End If
 
             File.Move(arquivo, caminhoMovido)
@@ -774,12 +779,14 @@ Public Class Principal
                                    "A instalação iniciará automaticamente.", "Mensagem do Enviador XML",
                                    MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             Dim pInstalar As Process = New Process()
+            ' Na pasta temporária do usuário, não na pasta corrente.
+            Dim instalador As String = Path.Combine(Path.GetTempPath(), "dotNet4.exe")
 
             Try
 
                 Dim wc As New Net.WebClient
                 log.GravarMsg("Iniciando download do .NET...", "")
-                wc.DownloadFile("http://servico.example/downloads/dotNet4.exe", "dotNet4.exe")
+                wc.DownloadFile("https://servico.example/downloads/dotNet4.exe", instalador)
                 log.GravarMsg("Download do .NET concluído...", "")
                 wc.Dispose()
 
@@ -789,7 +796,9 @@ Public Class Principal
             End Try
             Try
                 log.GravarMsg("Iniciando processo de instalação do .NET...", "")
-                pInstalar.StartInfo = New ProcessStartInfo("dotNet4.exe")
+                ' Só executa o instalador com assinatura válida da Microsoft.
+                If Not Util.Assinatura.Valida(instalador, "O=Microsoft Corporation") Then Throw New System.Security.SecurityException("Assinatura inválida: " & instalador)
+                pInstalar.StartInfo = New ProcessStartInfo(instalador)
 
                 pInstalar.Start()
                 pInstalar.WaitForExit()

@@ -17,7 +17,8 @@ Public MustInherit Class Ambiente
     ''' </summary>
     Protected mensagens As New List(Of String)
     ''' <summary>
-    ''' Answers for the next message boxes; OK (or Yes) when empty.
+    ''' Answers for the next message boxes; OK (or Yes) when empty. A folder dialog is answered OK
+    ''' with the SelectedPath the test set.
     ''' </summary>
     Protected respostas As New Queue(Of DialogResult)
     Private respondidas As New HashSet(Of Form)
@@ -47,8 +48,14 @@ Public MustInherit Class Ambiente
     End Sub
 
     Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
-        For Each caixa As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-            If respondidas.Add(caixa) Then
+        For Each caixa As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm").ToList()
+            If caixa.GetType().Name = "DialogForm" Then
+                If caixa.Visible AndAlso respondidas.Add(caixa) Then
+                    ' The folder dialog's one form is shown again by each choice.
+                    AddHandler caixa.VisibleChanged, Sub() respondidas.Remove(caixa)
+                    caixa.DialogResult = DialogResult.OK
+                End If
+            ElseIf respondidas.Add(caixa) Then
                 mensagens.Add(CStr(caixa.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(caixa)))
                 caixa.DialogResult = If(respostas.Count > 0, respostas.Dequeue(), DialogResult.Yes)
             End If

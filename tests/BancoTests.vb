@@ -35,16 +35,12 @@ Public Class BancoTests : Inherits Ambiente
     End Sub
 
     <Test>
-    Public Sub AtivarDesativar_so_relanca_a_falha_que_nao_pode_registrar()
+    Public Sub AtivarDesativar_registra_e_relanca_a_falha()
         File.Delete(Path.Combine(pasta, "db.sqlite"))
         File.WriteAllText(Path.Combine(pasta, "db.sqlite"), "não é um banco")
 
-        Assert.DoesNotThrow(Sub() Call New DbConfiguracao().AtivarDesativar(1, False))
-        Assert.That(Directory.GetFiles(Path.Combine(pasta, "Log", "Falhas")), Has.Length.EqualTo(1))
-
-        Directory.Delete(Path.Combine(pasta, "Log"), True)
-        File.WriteAllText(Path.Combine(pasta, "Log"), "")
         Assert.That(Sub() Call New DbConfiguracao().AtivarDesativar(1, False), Throws.Exception)
+        Assert.That(Directory.GetFiles(Path.Combine(pasta, "Log", "Falhas")), Has.Length.EqualTo(1))
     End Sub
 
     <Test>

@@ -9,9 +9,16 @@ Public Class FormulariosTests : Inherits Ambiente
 
     <Test>
     Public Sub Diretorios_valida_salva_lista_por_licenca_e_exclui()
+        Dim monitorada As String = Directory.CreateDirectory(Path.Combine(pasta, "xml")).FullName
+        Using form As New Diretorios
+            form.Show()
+            form.txtDiretorio.Text = monitorada
+            form.btnSalvarDiretorio.PerformClick()
+            Assert.That(mensagens.Last(), Iz.EqualTo("Selecione um CPF/CNPJ!"))
+        End Using
+
         GravarLicenca("12345678000199")
         Dim cpf = GravarLicenca("98765432100")
-        Dim monitorada As String = Directory.CreateDirectory(Path.Combine(pasta, "xml")).FullName
 
         Using form As New Diretorios
             form.Show()
@@ -64,6 +71,14 @@ Public Class FormulariosTests : Inherits Ambiente
 
                 form.nudIntervalo.Value = 2
                 form.rdbSim.Checked = True
+                Dim monitorada As String = Directory.CreateDirectory(Path.Combine(pasta, "xml")).FullName
+                Call New DbDiretorio().Salvar(GravarLicenca("12345678000199").id, monitorada)
+                For Each escolhida As String In {Path.Combine(monitorada, "enviados"), pasta}
+                    form.fdb1.SelectedPath = Directory.CreateDirectory(escolhida).FullName
+                    GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.txtDiretorioDestino, {EventArgs.Empty})
+                    Assert.That(mensagens.Last(), Does.StartWith("Não é possível escolher este diretório"), escolhida)
+                    Assert.That(form.txtDiretorioDestino.Text, Iz.Empty)
+                Next
                 form.txtDiretorioDestino.Text = pasta
                 form.btnSalvarConfiguracoes.PerformClick()
                 Assert.That(mensagens.Last(), Iz.EqualTo("Configurações salvas com sucesso..."))

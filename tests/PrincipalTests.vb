@@ -85,6 +85,29 @@ Public Class PrincipalTests : Inherits Ambiente
     End Sub
 
     <Test>
+    Public Sub Falta_do_DFe_gerador_deixa_o_arquivo_para_a_ultima_licenca()
+        IniciarServicos()
+        Dim primeira = GravarLicenca("12345678000199")
+        Dim ultima = GravarLicenca("98765432100")
+        Globais.Configuracoes.AddRange({primeira, ultima})
+        Dim monitorada As String = Directory.CreateDirectory(Path.Combine(pasta, "xml")).FullName
+        Dim evento As String = Path.Combine(monitorada, "evento.xml")
+        Dim chave As String = New String("7"c, 44)
+        File.WriteAllText(evento, "<procEventoNFe xmlns=""http://www.portalfiscal.inf.br/nfe""><evento><infEvento Id=""ID110111" & chave & "01""><chNFe>" & chave & "</chNFe></infEvento></evento></procEventoNFe>")
+
+        Using principal As New Principal
+            principal.VerificarDiretorio(primeira, monitorada)
+            Assert.That(File.Exists(evento), Iz.True)
+            Assert.That(New DbEnvio().Obter("0", Today, Today.AddDays(1), "", 0), Iz.Empty)
+
+            principal.VerificarDiretorio(ultima, monitorada)
+        End Using
+        Dim envio = New DbEnvio().Obter("0", Today, Today.AddDays(1), "", 0).Single()
+        Assert.That({envio.configuracaoId, envio.resultadoProcessamento}, Iz.EqualTo({ultima.id, ResultadoProcessamentoDFe.FaltaDFeGerador}))
+        Assert.That(File.Exists(envio.caminhoMovido), Iz.True)
+    End Sub
+
+    <Test>
     Public Sub Lote_recusado_e_registrado_e_mostrado_pela_situacao_do_recebimento()
         IniciarServicos()
         Dim licenca = GravarLicenca("123")

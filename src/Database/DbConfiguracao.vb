@@ -21,9 +21,8 @@ Public Class DbConfiguracao : Inherits DbBase
 
             conexao.Close()
         Catch ex As Exception
-            ' Rethrows only when GravarEx returns False; once the error is logged, the caller is
-            ' not told the update failed.
-            If Not log.GravarEx(ex) Then Throw ex
+            log.GravarEx(ex)
+            Throw ex
         Finally
             Desconectar()
         End Try
@@ -138,6 +137,7 @@ Public Class DbConfiguracao : Inherits DbBase
                     .moverArquivos = CBool(rd("mover_arquivo"))
                                                                    })
             End While
+            rd.Close()
 
         Catch ex As Exception
             log.GravarEx(ex)

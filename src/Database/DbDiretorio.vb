@@ -97,6 +97,7 @@ Public Class DbDiretorio : Inherits DbBase
                     .id = CInt(rd("id"))
                                                  })
             End While
+            rd.Close()
 
         Catch ex As Exception
             log.GravarEx(ex)

@@ -47,8 +47,12 @@ Public Class RecebimentoServico
 
         Dim infNFe As XElement = If(documento Is Nothing, Nothing, documento.Descendants().FirstOrDefault(Function(x) x.Name.LocalName = "infNFe"))
         Dim chave As Match = If(infNFe Is Nothing, Nothing, Regex.Match(If(CStr(infNFe.Attribute("Id")), ""), "^NFe(\d{44})$"))
+        ' An event (infEvento) names the NF-e it belongs to in chNFe; events are not stored here.
+        Dim gerador As XElement = If(documento Is Nothing, Nothing, documento.Descendants().FirstOrDefault(Function(x) x.Name.LocalName = "chNFe" AndAlso x.Parent.Name.LocalName = "infEvento"))
         If documento Is Nothing Then
             status = "503"
+        ElseIf gerador IsNot Nothing AndAlso Not Armazenado(gerador.Value) Then
+            status = "301"
         ElseIf chave Is Nothing OrElse Not chave.Success Then
             status = "501"
         ElseIf Not Participantes(infNFe).Contains(identificacao) Then
@@ -83,6 +87,12 @@ Public Class RecebimentoServico
                      .Select(Function(x) x.Value.Trim()).ToList()
     End Function
 
+    Private Function Armazenado(chave As String) As Boolean
+        SyncLock armazenados
+            Return armazenados.ContainsKey(chave)
+        End SyncLock
+    End Function
+
     Private Shared Function MotivoLote(status As String) As String
         Select Case status
             Case "101" : Return "Lote processado"
@@ -98,6 +108,7 @@ Public Class RecebimentoServico
             Case "102" : Return "DF-e existente"
             Case "501" : Return "Tipo desconhecido"
             Case "503" : Return "Falha na estrutura XML"
+            Case "301" : Return "Falta DF-e gerador"
             Case Else : Return "Nenhum participante autorizado"
         End Select
     End Function
