@@ -1,6 +1,6 @@
 ' Replacement for the outside receiving service (RecebimentoDFe.asmx: ReceberDFe). It really checks
-' each batch and each NF-e it gets and keeps what it stores in memory while it runs. It does not
-' judge the key: that is the licence service's part.
+' each batch and each NF-e or event it gets and keeps what it stores in memory while it runs. It does
+' not judge the key: that is the licence service's part.
 Imports System.Text.RegularExpressions
 Imports System.Xml
 
