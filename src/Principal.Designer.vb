@@ -54,7 +54,7 @@ Partial Class Principal
         Me.Label5 = New System.Windows.Forms.Label()
         Me.txtNomeArquivoPesquisa = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.cbbSatusPesquisa = New System.Windows.Forms.ComboBox()
+        Me.cbbStatusPesquisa = New System.Windows.Forms.ComboBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.dtpData1Pesquisa = New System.Windows.Forms.DateTimePicker()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -237,7 +237,7 @@ Partial Class Principal
         Me.GroupBox1.Controls.Add(Me.dgvDocs)
         Me.GroupBox1.Controls.Add(Me.txtNomeArquivoPesquisa)
         Me.GroupBox1.Controls.Add(Me.Label4)
-        Me.GroupBox1.Controls.Add(Me.cbbSatusPesquisa)
+        Me.GroupBox1.Controls.Add(Me.cbbStatusPesquisa)
         Me.GroupBox1.Controls.Add(Me.Label3)
         Me.GroupBox1.Controls.Add(Me.dtpData1Pesquisa)
         Me.GroupBox1.Controls.Add(Me.Label1)
@@ -305,18 +305,18 @@ Partial Class Principal
         Me.Label4.TabIndex = 6
         Me.Label4.Text = "Nome do arquivo:"
         '
-        'cbbSatusPesquisa
+        'cbbStatusPesquisa
         '
-        Me.cbbSatusPesquisa.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cbbSatusPesquisa.Font = New System.Drawing.Font("Trebuchet MS", 8.0!)
-        Me.cbbSatusPesquisa.FormattingEnabled = True
-        Me.cbbSatusPesquisa.IntegralHeight = False
-        Me.cbbSatusPesquisa.Items.AddRange(New Object() {"Todos", "Armazenado", "Não armazenado"})
-        Me.cbbSatusPesquisa.Location = New System.Drawing.Point(12, 182)
-        Me.cbbSatusPesquisa.Margin = New System.Windows.Forms.Padding(0)
-        Me.cbbSatusPesquisa.Name = "cbbSatusPesquisa"
-        Me.cbbSatusPesquisa.Size = New System.Drawing.Size(218, 24)
-        Me.cbbSatusPesquisa.TabIndex = 4
+        Me.cbbStatusPesquisa.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbbStatusPesquisa.Font = New System.Drawing.Font("Trebuchet MS", 8.0!)
+        Me.cbbStatusPesquisa.FormattingEnabled = True
+        Me.cbbStatusPesquisa.IntegralHeight = False
+        Me.cbbStatusPesquisa.Items.AddRange(New Object() {"Todos", "Armazenado", "Não armazenado"})
+        Me.cbbStatusPesquisa.Location = New System.Drawing.Point(12, 182)
+        Me.cbbStatusPesquisa.Margin = New System.Windows.Forms.Padding(0)
+        Me.cbbStatusPesquisa.Name = "cbbStatusPesquisa"
+        Me.cbbStatusPesquisa.Size = New System.Drawing.Size(218, 24)
+        Me.cbbStatusPesquisa.TabIndex = 4
         '
         'Label3
         '
@@ -610,7 +610,7 @@ Partial Class Principal
     Friend WithEvents cbbCpfCnpjPesquisa As System.Windows.Forms.ComboBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents txtNomeArquivoPesquisa As System.Windows.Forms.TextBox
-    Friend WithEvents cbbSatusPesquisa As System.Windows.Forms.ComboBox
+    Friend WithEvents cbbStatusPesquisa As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents btnPesquisar As System.Windows.Forms.Button
     Friend WithEvents lblQuantidadeArquivos As System.Windows.Forms.Label

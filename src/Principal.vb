@@ -87,14 +87,14 @@ Public Class Principal
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Principal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         VerificarTipoUsuario()
         VerificarDatabase()
         VerificarInicioAutomatico()
 
         Me.CenterToScreen()
 
-        VerificarVersaoNetFramewrok()
+        VerificarVersaoNetFramework()
         CarregarPreferencias()
 
         IniciarEnvio()
@@ -388,9 +388,9 @@ Public Class Principal
         While 1
             Control.CheckForIllegalCrossThreadCalls = False
             ' Roda todas as licenças
-            For i2 As Integer = 0 To Globais.Configuracoes.Count - 1
-                GravarLog(Nothing, "Verificando configuração: " + Globais.Configuracoes(i2).cpfCnpj)
-                Dim configuracao As Configuracao = Globais.Configuracoes(i2)
+            For i As Integer = 0 To Globais.Configuracoes.Count - 1
+                GravarLog(Nothing, "Verificando configuração: " + Globais.Configuracoes(i).cpfCnpj)
+                Dim configuracao As Configuracao = Globais.Configuracoes(i)
                 GravarLog(Nothing, "Executando varredura...")
 
                 For Each d As Diretorio In configuracao.diretorios
@@ -575,7 +575,7 @@ Public Class Principal
 
 
         Me.cbbCpfCnpjPesquisa.SelectedIndex = 0
-        Me.cbbSatusPesquisa.SelectedIndex = 0
+        Me.cbbStatusPesquisa.SelectedIndex = 0
     End Sub
 
     ''' <summary>
@@ -592,8 +592,8 @@ Public Class Principal
                               New Date(data1.Year, data1.Month, data1.Day, 0, 0, 0, 0),
                               New Date(data2.Year, data2.Month, data2.Day, 23, 59, 59, 999),
                               Me.txtNomeArquivoPesquisa.Text, _
-                              IIf(Me.cbbSatusPesquisa.SelectedIndex = 0, 0, IIf(Me.cbbSatusPesquisa.SelectedIndex = 1, 1, -1)))
-            PopularGdv(envios)
+                              IIf(Me.cbbStatusPesquisa.SelectedIndex = 0, 0, IIf(Me.cbbStatusPesquisa.SelectedIndex = 1, 1, -1)))
+            PopularDgv(envios)
 
         Catch ex As Exception
             MessageBox("Não foi possível ao buscar o histórico dos arquivos enviados...")
@@ -606,7 +606,7 @@ Public Class Principal
     ''' </summary>
     ''' <param name="envios">Lista de envios</param>
     ''' <remarks></remarks>
-    Private Sub PopularGdv(ByRef envios As List(Of Envio))
+    Private Sub PopularDgv(ByRef envios As List(Of Envio))
         Dim funcoes As Util.FuncoesBasicas = New Util.FuncoesBasicas
         Me.dgvDocs.Rows.Clear()
         For Each e As Envio In envios
@@ -757,7 +757,7 @@ Public Class Principal
     ''' Verifica a versão instalada do .NET e, caso não esteja disponível, é feita a tentativa de instalação da versão necessária.
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub VerificarVersaoNetFramewrok()
+    Private Sub VerificarVersaoNetFramework()
         Dim log As Util.Log = New Util.Log()
         Dim rk As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
         Dim names As String() = rk.GetSubKeyNames()

@@ -142,15 +142,15 @@ Public Class PrincipalTests : Inherits Ambiente
             Abrir(principal, cnpj, cpf)
             Assert.That(principal.lblQuantidadeArquivos.Text, Iz.EqualTo("2 arquivos"))
 
-            principal.cbbSatusPesquisa.SelectedIndex = 1
+            principal.cbbStatusPesquisa.SelectedIndex = 1
             principal.btnPesquisar.PerformClick()
             Assert.That(principal.lblQuantidadeArquivos.Text, Iz.EqualTo("1 arquivo"))
             Assert.That(principal.dgvDocs.Rows(0).Cells("descricaoStatusEnvio").Value, Iz.EqualTo("DF-e armazenado"))
-            principal.cbbSatusPesquisa.SelectedIndex = 2
+            principal.cbbStatusPesquisa.SelectedIndex = 2
             principal.btnPesquisar.PerformClick()
             Assert.That(principal.dgvDocs.Rows(0).Cells("arquivo").Value, Iz.EqualTo("/xml/outra.xml"))
 
-            principal.cbbSatusPesquisa.SelectedIndex = 0
+            principal.cbbStatusPesquisa.SelectedIndex = 0
             principal.dtpData1Pesquisa.Value = Today.AddDays(-2)
             principal.btnPesquisar.PerformClick()
             Assert.That(principal.lblQuantidadeArquivos.Text, Iz.EqualTo("3 arquivos"))
