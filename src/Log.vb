@@ -28,7 +28,7 @@ Public Class Log
     ''' CheckedChanged fires on both checking and unchecking, so switching to either log type
     ''' reloads the list.
     ''' </summary>
-    Private Sub rdbLogEventos_Click(sender As Object, e As EventArgs) Handles rdbLogEventos.CheckedChanged
+    Private Sub rdbLogEventos_CheckedChanged(sender As Object, e As EventArgs) Handles rdbLogEventos.CheckedChanged
         txtTextoLog.Text = ""
         listarArquivosLog()
     End Sub

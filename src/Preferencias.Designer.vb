@@ -29,7 +29,7 @@ Partial Class Preferencias
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.txtDiretorioDestino = New System.Windows.Forms.TextBox()
-        Me.fdb1 = New System.Windows.Forms.FolderBrowserDialog()
+        Me.fbd1 = New System.Windows.Forms.FolderBrowserDialog()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.rdbNao = New System.Windows.Forms.RadioButton()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -216,7 +216,7 @@ Partial Class Preferencias
     Friend WithEvents nudIntervalo As System.Windows.Forms.NumericUpDown
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents txtDiretorioDestino As System.Windows.Forms.TextBox
-    Friend WithEvents fdb1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents fbd1 As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents btnSalvarConfiguracoes As System.Windows.Forms.Button

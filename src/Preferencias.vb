@@ -1,11 +1,11 @@
 Public Class Preferencias
     Dim log As New Util.Log
 
-    Private Sub Intervalo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Preferencias_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         verificarConfiguracoes()
     End Sub
 
-    Private Sub cbbMedidaIntervalo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbHora.CheckedChanged, rdbMinuto.CheckedChanged
+    Private Sub rdbUnidadeTempo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbHora.CheckedChanged, rdbMinuto.CheckedChanged
         alterarLimitesNudIntervalo()
     End Sub
 
@@ -80,13 +80,13 @@ Public Class Preferencias
     End Sub
 
     Private Sub escolherDiretorio()
-        If fdb1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If fbd1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Dim db As New Database.DbDiretorio
 
             For Each diretorio As Entidades.Diretorio In db.Obter(0)
                 ' Refused both inside a monitored folder and above one (VerificarArquivos skips a
                 ' monitored folder that lies under the destination).
-                If fdb1.SelectedPath.Contains(diretorio.caminho) OrElse diretorio.caminho.Contains(fdb1.SelectedPath) Then
+                If fbd1.SelectedPath.Contains(diretorio.caminho) OrElse diretorio.caminho.Contains(fbd1.SelectedPath) Then
                     MessageBox.Show("Não é possível escolher este diretório. O diretório de destino dos arquivos enviados não pode estar na hierarquia de um diretório que é monitorado...", "Mensagem do Enviador XML")
                     ' A rejected choice also clears any earlier path.
                     Me.txtDiretorioDestino.Text = ""
@@ -94,7 +94,7 @@ Public Class Preferencias
                 End If
             Next
 
-            Me.txtDiretorioDestino.Text = fdb1.SelectedPath
+            Me.txtDiretorioDestino.Text = fbd1.SelectedPath
         End If
     End Sub
 End Class

@@ -74,7 +74,7 @@ Public Class FormulariosTests : Inherits Ambiente
                 Dim monitorada As String = Directory.CreateDirectory(Path.Combine(pasta, "xml")).FullName
                 Call New DbDiretorio().Salvar(GravarLicenca("12345678000199").id, monitorada)
                 For Each escolhida As String In {Path.Combine(monitorada, "enviados"), pasta}
-                    form.fdb1.SelectedPath = Directory.CreateDirectory(escolhida).FullName
+                    form.fbd1.SelectedPath = Directory.CreateDirectory(escolhida).FullName
                     GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.txtDiretorioDestino, {EventArgs.Empty})
                     Assert.That(mensagens.Last(), Does.StartWith("Não é possível escolher este diretório"), escolhida)
                     Assert.That(form.txtDiretorioDestino.Text, Iz.Empty)
