@@ -180,9 +180,9 @@ Public Class Licencas
                 Dim mover As Boolean = If(dgvLicencas.Rows(e.RowIndex).Cells("mover").Value = "Sim", False, True)
 
                 Try
-                    If MessageBox.Show("Ao ativar a opção Mover, todos os arquivos serão movidos após a tentativa de envio..." & Chr(13) & Chr(10) & _
-                                       "Ao desativar a opção, o arquivo permanecerá no mesmo diretório, mas não será enviado novamente." & Chr(13) & Chr(10) & _
-                                       "A alteração não tem efeito sobre os arquivos já enviados." & Chr(13) & Chr(10) & _
+                    If MessageBox.Show("Ao ativar a opção Mover, todos os arquivos serão movidos após a tentativa de envio..." & vbCrLf & _
+                                       "Ao desativar a opção, o arquivo permanecerá no mesmo diretório, mas não será enviado novamente." & vbCrLf & _
+                                       "A alteração não tem efeito sobre os arquivos já enviados." & vbCrLf & _
                                        "Deseja realmente modificar esta configuração?", "Mensagem do Enviador XML", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
                         dbConf.AlterarParametroMoverArquivos(dgvLicencas.Rows(e.RowIndex).Cells("id").Value, mover)
@@ -213,7 +213,7 @@ Public Class Licencas
                     End If
 
                     For Each d As Entidades.Diretorio In dirs
-                        texto &= d.caminho & Chr(13) & Chr(10)
+                        texto &= d.caminho & vbCrLf
                     Next
 
                     MessageBox.Show(texto, "Mensagem do Enviador XML")
@@ -234,12 +234,12 @@ Public Class Licencas
                     Dim tag As String
 
                     If ativar Then
-                        texto = "Ao ativar uma configuração, todos os diretórios dependentes passarão a ser monitorados..." & Chr(13) & Chr(10) & _
-                                "Se não houver nenhum diretório configurado, será necessário selecionar os diretórios novamente." & Chr(13) & Chr(10) & _
+                        texto = "Ao ativar uma configuração, todos os diretórios dependentes passarão a ser monitorados..." & vbCrLf & _
+                                "Se não houver nenhum diretório configurado, será necessário selecionar os diretórios novamente." & vbCrLf & _
                                 "Deseja realmente ativar esta configuração?"
                         tag = "Sim"
                     Else
-                        texto = "Ao desativar uma configuração, os diretórios dependentes não serão mais monitorados e o CPF/CNPJ não irá mais enviar os documentos para o sistema de armazenamento..." & Chr(13) & Chr(10) & _
+                        texto = "Ao desativar uma configuração, os diretórios dependentes não serão mais monitorados e o CPF/CNPJ não irá mais enviar os documentos para o sistema de armazenamento..." & vbCrLf & _
                                 "Deseja realmente desativar esta configuração?"
                         tag = "Não"
                     End If

@@ -186,8 +186,8 @@ Public Class Principal
     Private Sub VerificarTipoUsuario()
         If Not My.User.IsInRole(ApplicationServices.BuiltInRole.Administrator) AndAlso Application.StartupPath.Contains("C:\") Then
             MessageBox("Se o Enviador XML estiver sendo executado na unidade do Sistema Operacional é necessário que seja utilizado um usuário do tipo administrador." &
-                               "Caso contrário, podem ocorrer falhas de permissão de acesso." & Chr(13) & Chr(10) &
-                               "Execute o aplicativo com privilégios de usuário administrador!" & Chr(13) & Chr(10) &
+                               "Caso contrário, podem ocorrer falhas de permissão de acesso." & vbCrLf &
+                               "Execute o aplicativo com privilégios de usuário administrador!" & vbCrLf &
                                "OBS: Se preferir, configure o arquivo executável para que seja sempre executado desta forma. Para fazer isto, acesse as propriedades do arquivo" & Application.ExecutablePath & " e marque a opção 'Executar como administrador'!")
             Environment.Exit(1)
         End If
@@ -201,7 +201,7 @@ Public Class Principal
         Dim log As Util.Log = New Util.Log()
         Try
             If Not IO.File.Exists(Globais.AppDir & "\db.sqlite") Then
-                MessageBox("O banco de dados do aplicativo não foi localizado. Não é possível continuar." & Chr(13) & Chr(10) & "Reinstale o aplicativo ou baixe a versão portátil novamente!")
+                MessageBox("O banco de dados do aplicativo não foi localizado. Não é possível continuar." & vbCrLf & "Reinstale o aplicativo ou baixe a versão portátil novamente!")
                 log.GravarMsg("Banco de dados não localizado...", "")
                 Environment.Exit(1)
             End If
@@ -385,7 +385,7 @@ Public Class Principal
     Private Sub IniciarVerificacao()
         GravarLog(Nothing, "Iniciando thread de verificação de diretórios...")
 
-        While 1
+        While True
             Control.CheckForIllegalCrossThreadCalls = False
             ' Roda todas as licenças
             For i As Integer = 0 To Globais.Configuracoes.Count - 1
@@ -508,7 +508,7 @@ Public Class Principal
                         End If
 
                         If resul.status <> wsRecebimento.statusRecebimento.Item101 Then
-                            GravarLog(Nothing, "Arquivo não recebido: " & f.FullName & Chr(13) & Chr(10) & "Motivo: " & resul.xMotivo & Chr(13) & Chr(10) & "Configuração: " & configuracao.cpfCnpj & " - " & configuracao.chave)
+                            GravarLog(Nothing, "Arquivo não recebido: " & f.FullName & vbCrLf & "Motivo: " & resul.xMotivo & vbCrLf & "Configuração: " & configuracao.cpfCnpj & " - " & configuracao.chave)
                         End If
                     Catch ex As Exception
                         GravarLog(ex, String.Empty)
@@ -635,7 +635,7 @@ Public Class Principal
                 End If
             ElseIf Me.dgvDocs.Columns(e.ColumnIndex).Name = "reenviar" Then
                 Dim status = Me.dgvDocs.Rows(e.RowIndex).Cells("statusEnvio").Value
-                If status <= 2 Then
+                If status <= ResultadoProcessamentoDFe.DFeExistente Then
                     MessageBox("Não é permitido reenviar um arquivo já recebido e armazenado...")
                 Else
                     reenviarArquivo(Me.dgvDocs.Rows(e.RowIndex).Cells("idConf").Value, Me.dgvDocs.Rows(e.RowIndex).Cells("arquivo").Value, Me.dgvDocs.Rows(e.RowIndex).Cells("arquivoMovido").Value)
@@ -772,10 +772,10 @@ Public Class Principal
         log.GravarMsg("Versão do .NET não localizada...", "")
 
         If System.Windows.Forms.MessageBox.Show("Não foi possível encontrar uma versão adequada do .NET Framework em seu sistema." &
-                                   Chr(13) & Chr(10) &
+                                   vbCrLf &
                                    "O Enviador XML necessita do .NET Framework 4.0 ou superior." &
-                                   Chr(13) & Chr(10) &
-                                   "Clique em 'Sim' para fazer donwload e aguarde!" & Chr(13) & Chr(10) &
+                                   vbCrLf &
+                                   "Clique em 'Sim' para fazer donwload e aguarde!" & vbCrLf &
                                    "A instalação iniciará automaticamente.", "Mensagem do Enviador XML",
                                    MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             Dim pInstalar As Process = New Process()
@@ -834,8 +834,8 @@ Public Class Principal
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub msgSuporteTecnico()
-        MessageBox("Para suporte técnico, entre em contato através do telefone " & Chr(13) & Chr(10) &
-                   "(00) 0000-0000 ou do email suporte@servico.example!" & Chr(13) & Chr(10) &
+        MessageBox("Para suporte técnico, entre em contato através do telefone " & vbCrLf &
+                   "(00) 0000-0000 ou do email suporte@servico.example!" & vbCrLf &
                    "Se preferir, você pode entrar em contato diretamente com a ACI de sua cidade!")
     End Sub
 
