@@ -173,8 +173,6 @@ Public Class Licencas
             If dgvLicencas.Columns(e.ColumnIndex).Name = "mover" Then
                 ' Mover arquivos
                 Dim dbConf As New Database.DbConfiguracao
-                Dim id As Integer
-                Integer.TryParse(dgvLicencas.Rows(e.RowIndex).Cells("id").Value, id)
                 ' The displayed text is the only record of the current state; the new value is its
                 ' opposite.
                 Dim mover As Boolean = If(dgvLicencas.Rows(e.RowIndex).Cells("mover").Value = "Sim", False, True)
@@ -224,8 +222,6 @@ Public Class Licencas
 
             ElseIf dgvLicencas.Columns(e.ColumnIndex).Name = "ativa" Then
                 Dim dbConf As New Database.DbConfiguracao
-                Dim id As Integer
-                Integer.TryParse(dgvLicencas.Rows(e.RowIndex).Cells("id").Value, id)
                 ' The new state is the opposite of the "Sim"/"Não" text shown in the cell.
                 Dim ativar As Boolean = If(dgvLicencas.Rows(e.RowIndex).Cells("ativa").Value = "Sim", False, True)
 

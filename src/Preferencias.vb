@@ -63,7 +63,7 @@ Public Class Preferencias
             ' 60 selects hours.
             My.Settings.UnidadeTempo = CByte(If(Me.rdbMinuto.Checked = True, 1, 60))
             My.Settings.DiretorioArquivosEnviados = Me.txtDiretorioDestino.Text
-            My.Settings.IniciarOculto = If(Me.rdbSim.Checked = True, True, False)
+            My.Settings.IniciarOculto = Me.rdbSim.Checked
             My.Settings.Save()
 
             ' The globals change only after Save succeeds, so a failed save leaves them unchanged.

@@ -449,7 +449,7 @@ Public Class Principal
 
             Dim dbEnvio As DbEnvio = New DbEnvio()
             Dim envio As Envio = New Envio()
-            Dim serv As Global.EnviadorXML.wsRecebimento.RecebimentoDFe = New Global.EnviadorXML.wsRecebimento.RecebimentoDFe("http://ws.servico.example/RecebimentoDFe.asmx")
+            Dim serv As New RecebimentoDFe("http://ws.servico.example/RecebimentoDFe.asmx")
             Dim funcoes As Util.FuncoesBasicas = New Util.FuncoesBasicas
 
             GravarLog(Nothing, configuracao.cpfCnpj & " - verificando diretório " & diretorio)
@@ -486,7 +486,6 @@ Public Class Principal
 
                         xdoc.Load(f.FullName)
                         rec.loteDFe = New DFe() {New DFe()}
-                        rec.loteDFe(0) = New Global.EnviadorXML.wsRecebimento.DFe()
                         rec.loteDFe(0).idDFe = f.GetHashCode
                         rec.loteDFe(0).xml = xdoc.OuterXml
 
@@ -684,7 +683,6 @@ Public Class Principal
     Private Function reenviarArquivo(ByVal idConf As Integer, fName As String) As Boolean
 
         Dim log As Util.Log = New Util.Log
-        Dim funcoes As Util.FuncoesBasicas = New Util.FuncoesBasicas
         Dim dbConfig As DbConfiguracao = New DbConfiguracao
         Dim dbEnvio As DbEnvio = New DbEnvio
         Dim configs As List(Of EnviadorXML.Entidades.Configuracao)
@@ -717,10 +715,9 @@ Public Class Principal
         xdoc = New XmlDocument()
         Try
 
-            serv = New Global.EnviadorXML.wsRecebimento.RecebimentoDFe("http://ws.servico.example/RecebimentoDFe.asmx")
+            serv = New RecebimentoDFe("http://ws.servico.example/RecebimentoDFe.asmx")
             xdoc.Load(fName)
             rec.loteDFe = New DFe() {New DFe()}
-            rec.loteDFe(0) = New Global.EnviadorXML.wsRecebimento.DFe()
             rec.loteDFe(0).idDFe = fName.GetHashCode
             rec.loteDFe(0).xml = xdoc.OuterXml
 

@@ -60,7 +60,7 @@ Public Class PrincipalTests : Inherits Ambiente
             principal.VerificarDiretorio(licenca, monitorada)
         End Using
 
-        Dim envios = New DbEnvio().Obter(CStr(licenca.id), Today, Today.AddDays(1), "", 0).ToDictionary(Function(e) Path.GetFileName(e.caminho))
+        Dim envios = New DbEnvio().Obter(licenca.id, Today, Today.AddDays(1), "", 0).ToDictionary(Function(e) Path.GetFileName(e.caminho))
         Dim esperados As New Dictionary(Of String, ResultadoProcessamentoDFe) From {
             {"nota.xml", ResultadoProcessamentoDFe.DFeArmazenado},
             {"outra.xml", ResultadoProcessamentoDFe.ParticipantesSemAutorizacao},
@@ -98,11 +98,11 @@ Public Class PrincipalTests : Inherits Ambiente
         Using principal As New Principal
             principal.VerificarDiretorio(primeira, monitorada)
             Assert.That(File.Exists(evento), Iz.True)
-            Assert.That(New DbEnvio().Obter("0", Today, Today.AddDays(1), "", 0), Iz.Empty)
+            Assert.That(New DbEnvio().Obter(0, Today, Today.AddDays(1), "", 0), Iz.Empty)
 
             principal.VerificarDiretorio(ultima, monitorada)
         End Using
-        Dim envio = New DbEnvio().Obter("0", Today, Today.AddDays(1), "", 0).Single()
+        Dim envio = New DbEnvio().Obter(0, Today, Today.AddDays(1), "", 0).Single()
         Assert.That({envio.configuracaoId, envio.resultadoProcessamento}, Iz.EqualTo({ultima.id, ResultadoProcessamentoDFe.FaltaDFeGerador}))
         Assert.That(File.Exists(envio.caminhoMovido), Iz.True)
     End Sub

@@ -86,7 +86,6 @@ Public Class DbDiretorio : Inherits DbBase
             End If
 
             With cmd
-                .Parameters.Add("@id_configuracao", DbType.Int32).Value = idConf
                 .CommandText = cmdSql
                 rd = .ExecuteReader()
             End With

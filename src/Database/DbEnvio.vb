@@ -76,7 +76,7 @@ Public Class DbEnvio : Inherits DbBase
             rd = cmd.ExecuteReader()
 
             If rd.Read() Then
-                Dim envioEncontrado As New Envio() With {
+                envio = New Envio() With {
                     .caminho = CStr(rd("caminho")),
                     .codHash = codigoHash,
                     .dataHoraEnvio = CDate(rd("data_hora_envio")),
@@ -85,7 +85,6 @@ Public Class DbEnvio : Inherits DbBase
                     .resultadoEnvio = CInt(rd("resultado_envio")),
                     .configuracaoId = CInt(rd("configuracao_id"))
                                                                     }
-                envio = envioEncontrado
             End If
             rd.Close()
 
@@ -104,7 +103,7 @@ Public Class DbEnvio : Inherits DbBase
     ''' Both dates are inclusive; an idConf of 0 or less, an empty texto and a status of 0 each
     ''' leave that filter out.
     ''' </summary>
-    Public Function Obter(ByRef idConf As String, d1 As Date, d2 As Date, texto As String, status As Integer) As List(Of Envio)
+    Public Function Obter(ByRef idConf As Integer, d1 As Date, d2 As Date, texto As String, status As Integer) As List(Of Envio)
 
         Dim lstEnvios As New List(Of Envio)
 
