@@ -107,8 +107,8 @@ Public Class Licencas
                     MessageBox.Show("Não foi possível escrever o log no diretório do sistema...Certifique-se de que o seu usuário tem permissão de escrita na pasta onde o Enviador XML está instalado!", "Mensagem do Enviador XML")
                 End Try
 
-                ' Gravar reports by return code, not by exception. Any value other than the two
-                ' checked below counts as success.
+                ' Gravar returns registroExistente or registroCriado, and throws on a failure, which
+                ' the outer Catch reports.
                 Dim retornoGravacao As SByte = dbConf.Gravar(licenca)
 
                 Try
